@@ -203,6 +203,22 @@ Public Class MainWindow
 	End Sub
 
 	''' <summary>
+	''' Sets three equal circles in a triangle around the middle of the control, each wholly
+	''' inside it; their centres lie a third of the way out, so all three overlap the middle.
+	''' </summary>
+	Private Sub MeasureThreeCircle(ByVal requestedControl As Control, ByRef circleRadius As Integer, ByRef circle1Center As Point, ByRef circle2Center As Point, ByRef circle3Center As Point)
+		Dim centerX As Integer = requestedControl.Width \ 2
+		Dim centerY As Integer = requestedControl.Height \ 2
+		Dim distance As Integer = Math.Min(centerX, centerY) \ 3
+
+		circleRadius = Math.Min(centerX, centerY) - distance
+		' top, bottom left, bottom right (cos 30 = 0.866)
+		circle1Center = New Point(centerX, centerY - distance)
+		circle2Center = New Point(centerX - distance * 866 \ 1000, centerY + distance \ 2)
+		circle3Center = New Point(centerX + distance * 866 \ 1000, centerY + distance \ 2)
+	End Sub
+
+	''' <summary>
 	''' Adds the RGB of y to x pixel by pixel into a new bitmap that the caller must dispose.
 	''' </summary>
 	Private Function BlendAdditive(ByVal x As Bitmap, ByVal y As Bitmap) As Bitmap
@@ -222,9 +238,9 @@ Public Class MainWindow
 
 			For py As Integer = 0 To rect.Height - 1
 				' Rows are addressed by Stride, which can exceed Width * 4.
-				Dim p1 As IntPtr = New IntPtr(bitmapData1.Scan0.ToInt32 + bitmapData1.Stride * py)
-				Dim p2 As IntPtr = New IntPtr(bitmapData2.Scan0.ToInt32 + bitmapData2.Stride * py)
-				Dim destP As IntPtr = New IntPtr(destData.Scan0.ToInt32 + destData.Stride * py)
+				Dim p1 As IntPtr = New IntPtr(bitmapData1.Scan0.ToInt64 + bitmapData1.Stride * py)
+				Dim p2 As IntPtr = New IntPtr(bitmapData2.Scan0.ToInt64 + bitmapData2.Stride * py)
+				Dim destP As IntPtr = New IntPtr(destData.Scan0.ToInt64 + destData.Stride * py)
 
 				Dim offset As Integer = 0
 				For px As Integer = 0 To rect.Width - 1
@@ -268,9 +284,9 @@ Public Class MainWindow
 			destData = destBitmap.LockBits(rect, Imaging.ImageLockMode.WriteOnly, Imaging.PixelFormat.Format32bppArgb)
 
 			For py As Integer = 0 To rect.Height - 1
-				Dim p1 As IntPtr = New IntPtr(bitmapData1.Scan0.ToInt32 + bitmapData1.Stride * py)
-				Dim p2 As IntPtr = New IntPtr(bitmapData2.Scan0.ToInt32 + bitmapData2.Stride * py)
-				Dim destP As IntPtr = New IntPtr(destData.Scan0.ToInt32 + destData.Stride * py)
+				Dim p1 As IntPtr = New IntPtr(bitmapData1.Scan0.ToInt64 + bitmapData1.Stride * py)
+				Dim p2 As IntPtr = New IntPtr(bitmapData2.Scan0.ToInt64 + bitmapData2.Stride * py)
+				Dim destP As IntPtr = New IntPtr(destData.Scan0.ToInt64 + destData.Stride * py)
 
 				Dim offset As Integer = 0
 				For px As Integer = 0 To rect.Width - 1
@@ -324,7 +340,7 @@ Public Class MainWindow
 				)
 				' draw 'Hue wheel'
 				For sy As Integer = 0 To bmp.Height - 1
-					Dim destPtr As IntPtr = New IntPtr(destData.Scan0.ToInt32 + destData.Stride * sy)
+					Dim destPtr As IntPtr = New IntPtr(destData.Scan0.ToInt64 + destData.Stride * sy)
 
 					Dim offset As Integer = 0
 					For sx As Integer = 0 To bmp.Width - 1
@@ -360,7 +376,7 @@ Public Class MainWindow
 				Next
 
 				For sy As Integer = 0 To disp_rect.Height - 1
-					Dim destPtr As IntPtr = New IntPtr(destData.Scan0.ToInt32 + destData.Stride * (sy + disp_rect.Top))
+					Dim destPtr As IntPtr = New IntPtr(destData.Scan0.ToInt64 + destData.Stride * (sy + disp_rect.Top))
 					' Format32bppArgb uses four bytes per pixel, so the square's left edge
 					' starts 4 * Left bytes into the row.
 					Dim offset As Integer = 4 * disp_rect.Left
