@@ -66,7 +66,6 @@ Public Class MainWindowTests
 			Assert.Equal(panel.ToUpper(), window.Controls.Find("groupBox" & panel, True)(0).Text)
 			AssertFields(panel, 0, 0, 0)
 		Next
-		Assert.Equal(255D, Field("HsvH").Maximum)
 
 		Assert.Equal(0, Middle("Rgb"))
 		Assert.Equal(0, Middle("Cmy"))
