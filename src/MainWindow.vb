@@ -350,7 +350,7 @@ Public Class MainWindow
 						' outerRadius inclusive, and everything else stays white.
 						If (innerRadius <= r) AndAlso (r <= outerRadius) Then
 							' specified Hue
-							Dim hue As Byte = CByte(CInt(Math.Atan2((sy - centerX), (sx - centerX)) * 256 / (Math.PI * 2) + 320) Mod 256)
+							Dim hue As Byte = CByte(CInt(Math.Atan2((sy - centerY), (sx - centerX)) * 256 / (Math.PI * 2) + 320) Mod 256)
 
 							' Only pixels whose hue step equals H exactly turn black, giving a
 							' thin radial line at the current hue.

@@ -110,5 +110,9 @@ Public Class MainWindowTests
 		AssertFields("Hsv", 99, 255, 255)
 		Assert.True(HueLineAt(99))
 		Assert.False(HueLineAt(0))
+
+		' A picture that is not square turns the ring about its own middle.
+		window.Controls.Find("pictureBoxHsv", True)(0).Size = New Size(120, 80)
+		Assert.True(HueLineAt(99))
 	End Sub
 End Class
