@@ -20,7 +20,7 @@ Public Class MainWindow
 	End Sub
 
 	Private Sub Initialize()
-		Dim numericUpDownRgbs As NumericUpDown() = { _
+		Dim numericUpDowns As NumericUpDown() = { _
 			Me.numericUpDownRgbR, _
 			Me.numericUpDownRgbG, _
 			Me.numericUpDownRgbB, _
@@ -33,7 +33,7 @@ Public Class MainWindow
 		}
 
 		' set max/min/limit
-		For Each numud As NumericUpDown In numericUpDownRgbs
+		For Each numud As NumericUpDown In numericUpDowns
 			' Hue is kept as a byte like the other fields, so 255 is the top of every range
 			' and Convert.ToByte in the Validated handlers stays in range.
 			numud.Maximum = 255
