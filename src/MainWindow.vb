@@ -12,7 +12,7 @@ Public Class MainWindow
 		InitializeComponent()
 	End Sub
 
-	Protected Overloads Overrides Sub OnLoad(ByVal e As EventArgs)
+	Protected Overrides Sub OnLoad(ByVal e As EventArgs)
 		' Runs before MyBase.OnLoad so the ranges and handlers are set before the Load event
 		' is raised.
 		Initialize()
