@@ -119,7 +119,7 @@ Public Class MainWindow
 				bitmaps(i) = New Bitmap(requestedControl.Width, requestedControl.Height, Imaging.PixelFormat.Format32bppArgb)
 
 				Using g As Graphics = Graphics.FromImage(bitmaps(i))
-					g.Clear(Color.FromArgb(0, 0, 0))
+					g.Clear(Color.Black)
 
 					Using brush As New SolidBrush(colors(i))
 						g.FillEllipse(brush, New Rectangle(centers(i).X - circleRadius, centers(i).Y - circleRadius, circleD, circleD))
@@ -171,7 +171,7 @@ Public Class MainWindow
 				bitmaps(i) = New Bitmap(requestedControl.Width, requestedControl.Height, Imaging.PixelFormat.Format32bppArgb)
 
 				Using g As Graphics = Graphics.FromImage(bitmaps(i))
-					g.Clear(Color.FromArgb(0, 0, 0))
+					g.Clear(Color.Black)
 
 					Using brush As New SolidBrush(colors(i))
 						g.FillEllipse(brush, New Rectangle(centers(i).X - circleRadius, centers(i).Y - circleRadius, circleD, circleD))
@@ -182,7 +182,7 @@ Public Class MainWindow
 			' blend subtractive
 			Using bmpWhite As New Bitmap(requestedControl.Width, requestedControl.Height)
 				Using g As Graphics = Graphics.FromImage(bmpWhite)
-					g.Clear(Color.FromArgb(255, 255, 255))
+					g.Clear(Color.White)
 				End Using
 
 				Using bmp1 As Bitmap = BlendSubtractive(bmpWhite, bitmaps(0))
