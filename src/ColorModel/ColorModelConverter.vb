@@ -95,7 +95,7 @@ Namespace ColorModel
     Public Shared Function ToRgb(ByVal cmy as Cmy) As Rgb
       ' Not on a Byte flips all eight bits, which equals 255 minus the value, so it cannot
       ' overflow; C=40 gives R=215.
-      Return New Rgb(CByte(Not(cmy.C)), CByte(Not(cmy.M)), CByte(Not(cmy.Y)))
+      Return New Rgb(Not cmy.C, Not cmy.M, Not cmy.Y)
     End Function
     
     
@@ -202,7 +202,7 @@ Namespace ColorModel
     ''' <exception cref="System.Exception">変換後の色がCmyカラーモデルとして無効</exception>
     ''' <remarks>RgbカラーモデルからCmyカラーモデルへの変換</remarks>
     Public Shared Function ToCmy(ByVal rgb as Rgb) As Cmy
-      Return New Cmy(CByte(Not(rgb.R)), CByte(Not(rgb.G)), CByte(Not(rgb.B)))
+      Return New Cmy(Not rgb.R, Not rgb.G, Not rgb.B)
     End Function
     
     ''' <exception cref="System.Exception">変換後の色がCmyカラーモデルとして無効</exception>
